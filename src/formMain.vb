@@ -62,7 +62,7 @@ Public Class formMain
         ' Click a cell = Change its color
         CharEdited = True
 
-        Dim sccl As DataGridViewCell = DataGridView1.SelectedCells.Item(0)
+        Dim sccl As DataGridViewCell = DataGridView1(e.ColumnIndex, e.RowIndex)
 
         ' Only LimeGreen and Black cells toggle. The value column is white, so clicking it changes
         ' no pixel, but it still marks the char as edited and recomputes the row.
@@ -74,7 +74,7 @@ Public Class formMain
             sccl.Style.SelectionBackColor = Color.LimeGreen
         End If
 
-        RowByteValue(CShort(DataGridView1.SelectedCells.Item(0).RowIndex))
+        RowByteValue(CShort(e.RowIndex))
 
     End Sub
 
@@ -93,6 +93,8 @@ Public Class formMain
         Next
 
         DataGridView1(5, Row).Value = elaborated_value
+        ' Mono repaints a cell on a new value but not on a new style, so the pixels are redrawn here.
+        DataGridView1.InvalidateRow(Row)
 
         Dim temp_count As Byte
         Dim Line As String = ""
