@@ -8,6 +8,8 @@ Public Class formMain
         If CharEdited = True And txtValues.Text <> "0,0,0,0,0,0,0,0" Then
             If MessageBox.Show("Custom char not saved. Do you want to save it?", "Save", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 SaveSymbol()
+                ' A save that was cancelled or failed leaves the char edited, so the window stays open.
+                e.Cancel = CharEdited
             End If
         End If
     End Sub
@@ -195,6 +197,7 @@ Public Class formMain
                 SW.Close()
 
                 Result = True
+                CharEdited = False
 
             Catch ex As Exception
                 FErrorMsg = ex.Message.ToString
@@ -216,9 +219,6 @@ Public Class formMain
                 SaveSymbol()
             End If
         End If
-
-        ' The flag is cleared before the dialog, so it stays cleared even if no file is loaded.
-        CharEdited = False
 
         OFD.DefaultExt = ".cccf"
         OFD.Filter = "CustomCharCalculator file (.cccf)|*.cccf|Text file (.txt)|*.txt"
@@ -267,6 +267,7 @@ Public Class formMain
                     ' Valore dell'array OK!
                     ' Procedo con l'impostazione dei valori
                     SetEditorByVals(oSp)
+                    CharEdited = False
                 Else
                     ' Abbiamo un errore...
                     MessageBox.Show(FErrorMsg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -305,9 +306,6 @@ Public Class formMain
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveSymbol()
-        ' The edited flag is cleared whatever SaveSymbol's outcome, because SaveSymbol returns no
-        ' result.
-        CharEdited = False
     End Sub
 
     Private Sub btnOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen.Click

@@ -134,6 +134,14 @@ Public Class formMainTests
         Editor.btnSave.PerformClick()
         Assert.Equal("16,0,0,0,0,0,0,1", File.ReadAllText(FileName))
         File.Delete(FileName)
+
+        ' A cancelled save leaves the char unsaved, so closing still asks.
+        ClickCell(2, 2)
+        Answers.Enqueue({"Cancel"})
+        Editor.btnSave.PerformClick()
+        Answers.Enqueue({"No"})
+        Editor.Close()
+        Assert.Equal({"Save custom char file", "Save custom char file", "Save"}, Seen)
     End Sub
 
     <Fact>
@@ -168,9 +176,15 @@ Public Class formMainTests
     <Fact>
     Public Sub Close_AsksToSaveAnEditedChar()
         ClickCell(3, 1)
+        ' A save cancelled at closing keeps the window open.
+        Answers.Enqueue({"Yes"})
+        Answers.Enqueue({"Cancel"})
+        Editor.Close()
+        Assert.True(Editor.Visible)
+
         Answers.Enqueue({"No"})
         Editor.Close()
-        Assert.Equal({"Save"}, Seen)
+        Assert.Equal({"Save", "Save custom char file", "Save"}, Seen)
     End Sub
 
     <Fact>
