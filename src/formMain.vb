@@ -3,7 +3,7 @@ Public Class formMain
 
     Private CharEdited As Boolean = False
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub formMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Quando chiude devo controllare che l'archivio sia stato salvato e se la line editor è uguale a nulla!
         If CharEdited = True And txtValues.Text <> "0,0,0,0,0,0,0,0" Then
             If MessageBox.Show("Custom char not saved. Do you want to save it?", "Save", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
