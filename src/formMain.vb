@@ -200,7 +200,7 @@ Public Class formMain
                 CharEdited = False
 
             Catch ex As Exception
-                FErrorMsg = ex.Message.ToString
+                FErrorMsg = ex.Message
             End Try
 
             ' Se è fallito mostro il messaggio
